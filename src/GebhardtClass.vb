@@ -25,6 +25,15 @@ Public Class GebhardtClass
     End Enum
 
     ''' <summary>
+    ''' Fan types as SearchFan reads them: 1 ADH 00, 2 RDH 00, 4 RLM 50.
+    ''' </summary>
+    Public Enum TypeFan As Integer
+        forwardblades = 1
+        backwardblades = 2
+        axial = 4
+    End Enum
+
+    ''' <summary>
     ''' Dataset Results containing the objets
     ''' </summary>
     Public results As DataSet
