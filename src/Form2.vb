@@ -16,12 +16,12 @@ Public Class Form2
             Hex.SetFinsPitchPlate(Convert.ToDouble(FP.Text))
         Else
             Hex.SetVariableDrive(DRIVE.Checked)
+            Hex.SetFinsPitchWheel(Convert.ToDouble(FP.Text))
+            Hex.SetDimension(Convert.ToDouble(LENGTH.Text), Convert.ToDouble(HEIGHT1.Text))
             ' A negative length is passed as a wheel diameter; CInt rounds it, halves to even.
             If Convert.ToDouble(LENGTH.Text) < 0 Then
                 Hex.SetDiameter(CInt(Convert.ToDouble(LENGTH.Text)))
             End If
-            Hex.SetFinsPitchWheel(Convert.ToDouble(FP.Text))
-            Hex.SetDimension(Convert.ToDouble(LENGTH.Text), Convert.ToDouble(HEIGHT1.Text))
         End If
 
         ' Minimum efficiency is rounded to an integer: 50.5 becomes 50, 51.5 becomes 52.
