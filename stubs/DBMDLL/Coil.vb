@@ -6,7 +6,7 @@ Public Class Coil
 
     Private Const MaxRows As Integer = 12
     Private Const Patm As Double = 101.325
-    ' Fixed pressure drop limit (kPa) for choosing refrigerant and steam circuits.
+    ' Pressure drop limit (kPa) for choosing circuits where Form1 gives none (refrigerant, steam).
     Private Const FluidDpLimit As Double = 50
 
     Private pricePath As String
