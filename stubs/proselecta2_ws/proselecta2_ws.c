@@ -16,6 +16,13 @@
 
 static char *last;
 static size_t lastLen, lastCap;
+static locale_t cLocale, callerLocale;
+
+static locale_t plainLocale(void)
+{
+    if (!cLocale) cLocale = newlocale(LC_ALL_MASK, "C", (locale_t)0);
+    return cLocale;
+}
 
 /* Appends to the reply being built, in the C locale so numbers take a '.'. */
 static void put(const char *fmt, ...)
@@ -43,7 +50,7 @@ static double number(const char *s)
     snprintf(buf, sizeof buf, "%s", s ? s : "");
     for (i = 0; buf[i]; i++)
         if (buf[i] == ',') buf[i] = '.';
-    return strtod(buf, NULL);
+    return strtod_l(buf, NULL, plainLocale());
 }
 
 /* Copies at most len characters of the last reply. A shorter reply is terminated; a full one is
@@ -58,12 +65,9 @@ static int copyReply(char *erg, int len)
     return (int)lastLen;
 }
 
-static locale_t cLocale, callerLocale;
-
 static void begin(void)
 {
-    if (!cLocale) cLocale = newlocale(LC_ALL_MASK, "C", (locale_t)0);
-    callerLocale = uselocale(cLocale);
+    callerLocale = uselocale(plainLocale());
     lastLen = 0;
     put("");
 }
