@@ -51,7 +51,7 @@ Public Class Coil
 
         If p(14) > 0 Then
             If p(17) > tubesPerRow Then Return 2
-            If p(17) > 0 Then Return If(Compute(p, geo, CInt(p(14)), CInt(p(17))), 0S, 4S)
+            If p(17) > 0 Then Return If(Compute(p, geo, CInt(p(14)), tubesPerRow, CInt(p(17))), 0S, 4S)
             Return If(ComputeBestCircuits(p, geo, CInt(p(14)), tubesPerRow, limit), 0S, 4S)
         End If
 
@@ -98,16 +98,15 @@ Public Class Coil
     ' The fewest circuits whose fluid pressure drop stays within the limit, else the most.
     Private Function ComputeBestCircuits(ByVal p() As Double, ByVal geo() As Double, ByVal rows As Integer, ByVal tubesPerRow As Integer, ByVal limit As Double) As Boolean
         For circuits As Integer = 1 To tubesPerRow
-            If Not Compute(p, geo, rows, circuits) Then Return False
+            If Not Compute(p, geo, rows, tubesPerRow, circuits) Then Return False
             If LiquidPressureDrop <= limit Then Exit For
         Next
         Return True
     End Function
 
-    Private Function Compute(ByVal p() As Double, ByVal geo() As Double, ByVal rows As Integer, ByVal circuits As Integer) As Boolean
+    Private Function Compute(ByVal p() As Double, ByVal geo() As Double, ByVal rows As Integer, ByVal tubesPerRow As Integer, ByVal circuits As Integer) As Boolean
         Dim lenM As Double = p(18) / 1000, heightM As Double = p(19) / 1000
         Dim face As Double = lenM * heightM
-        Dim tubesPerRow As Integer = Math.Max(1, CInt(Math.Floor(p(19) / geo(0))))
         Dim di As Double = (geo(2) - 2 * geo(3)) / 1000
         Dim finPitch As Double = If(p(16) > 0, p(16), 2.5)
         Dim velocity As Double = p(5) / 3600 / face
