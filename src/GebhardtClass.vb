@@ -148,13 +148,14 @@ Public Class GebhardtClass
             ' the DLL, so the order must match the DLL's. Decimal literals here use a comma.
             webservicecheck = Blackbox(col, orgBufnum, myDrive, myType, myexec, [myclass], "ID_KEIN", "20", "C", myVolume, "m3/h", "", myPressure, "PA", "A", "1,2", "kg/m^3", MIN_ANTR, MAX_ANTR, "0,9", "1,4", "0", "0", "0", "0", "0", "MM", "0", "MM", "3-400-50", "NEIN", "NEIN", "3.6", "EN")
             ' Blackbox returns the length the reply needs. Only when that exceeds orgBufnum is the
-            ' buffer resized, the reply read with GetWebserviceLastResult and parsed.
+            ' buffer resized and the reply read with GetWebserviceLastResult; either way that many
+            ' characters of col are parsed.
             If webservicecheck > orgBufnum Then
                 orgBufnum = webservicecheck
                 col = Space(orgBufnum + 1)
                 webservicecheck = GetWebserviceLastResult(col, orgBufnum) ' get results
-                AddResultNicotra(col)
             End If
+            If webservicecheck > 0 Then AddResultNicotra(Left(col, webservicecheck))
 
             ' check if there is alternative choice
             If (inputvalue.type <> 4) Then
@@ -220,7 +221,7 @@ Public Class GebhardtClass
 
             End If
 
-            end_ = (str.Length + 1)
+            end_ = str.Length
         End If
 
         Dim ret As String = str.Substring(pos, (end_ - pos))
@@ -398,13 +399,16 @@ Public Class GebhardtClass
                                      BeltArray(8), BeltArray(9), BeltArray(10), BeltArray(11), BeltArray(12), BeltArray(13), BeltArray(14), BeltArray(15), BeltArray(16), BeltArray(17), _
                                      BeltArray(18), BeltArray(19), BeltArray(20), BeltArray(21), BeltArray(22), BeltArray(23), BeltArray(24), inputvalue.VERSION)
 
-        ' A reply that fits in 1000 characters is not read and yields 0, leaving beltResults
-        ' unchanged; otherwise the count includes rows from earlier calls.
+        ' A reply longer than 1000 characters is read with GetWebserviceLastResult. An empty reply
+        ' yields 0, leaving beltResults unchanged; otherwise the count includes rows from earlier
+        ' calls.
         If webservicecheck > orgBufnum Then
             orgBufnum = webservicecheck
             col = Space(orgBufnum + 1)
             webservicecheck = GetWebserviceLastResult(col, orgBufnum) ' get results
-            AddBeltNicotra(col)
+        End If
+        If webservicecheck > 0 Then
+            AddBeltNicotra(Left(col, webservicecheck))
             Return beltResults.Tables(0).Rows.Count
         Else
             Return 0

@@ -25,11 +25,16 @@ Public Class GebhardtTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub SelectTransmissionGivesBeltsWhoseRatioTurnsTheMotorSpeedIntoTheCurrentFansSpeed()
+    ' The last E2 fan has many belts; the E4 fan of size 355 has two, a reply shorter than the
+    ' 1000 characters GetTransmission passes first.
+    <Theory>
+    <InlineData(1, Nothing)>
+    <InlineData(2, "355")>
+    Public Sub SelectTransmissionGivesBeltsWhoseRatioTurnsTheMotorSpeedIntoTheCurrentFansSpeed(execution As Integer, size As String)
         Using f = Open(Of GEBHARDT)()
+            f.EXEC.SelectedIndex = execution
             f.Button1.PerformClick()
-            Dim fan = FanRows(f) - 1
+            Dim fan = If(size Is Nothing, FanRows(f) - 1, Enumerable.Range(0, FanRows(f)).First(Function(r) CStr(f.RESULTS.Item("BAUGROESSE", r).Value) = size))
             f.RESULTS.CurrentCell = f.RESULTS.Item(0, fan)
             f.Button2.PerformClick()
 
@@ -71,7 +76,7 @@ Public Class GebhardtTests
             Assert.NotNull(f.BELTS.DataSource)
 
             Dim fan = f.RESULTS.CurrentRow.Index
-            f.RESULTS.Item("DREHZAHL", fan).Value = (Value(f.RESULTS, "NV_MAX", fan) + 100).ToString(CultureInfo.InvariantCulture)
+            f.RESULTS.Item("DREHZAHL", fan).Value = (Value(f.RESULTS, "NV_MAX", fan) * 1.1).ToString(CultureInfo.InvariantCulture)
             f.Button2.PerformClick()
             Assert.Null(f.BELTS.DataSource)
             Assert.Equal(0, f.BELTS.RowCount)
