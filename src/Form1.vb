@@ -11,10 +11,10 @@ Public Class Form1
         If CALCTYPE.Text = "Condenser" And Convert.ToDouble(TGOUT.Text) < Convert.ToDouble(TGIN.Text) Then
             TGIN.Text = "0"
             TGOUT.Text = "20"
-            If LIQUIDTYPE.SelectedItem = "Water" Then
-                MsgBox("Water is not a valid freon")
-                Return
-            End If
+        End If
+        If CALCTYPE.Text = "Condenser" And LIQUIDTYPE.SelectedItem = "Water" Then
+            MsgBox("Water is not a valid freon")
+            Return
         End If
 
         ' This path and the assembly path in Form1_Load are relative, so they resolve against the
