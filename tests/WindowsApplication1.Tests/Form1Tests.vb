@@ -15,6 +15,11 @@ Public Module FormRunner
         Application.DoEvents()
         Return f
     End Function
+
+    ' The grid's rows, less the empty row kept for a new entry.
+    Public Function DataRows(grid As DataGridView) As List(Of DataGridViewRow)
+        Return grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).ToList()
+    End Function
 End Module
 
 Public Class Form1Tests

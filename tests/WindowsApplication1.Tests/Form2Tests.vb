@@ -1,9 +1,5 @@
 Public Class Form2Tests
 
-    Private Shared Function Rows(f As Form2) As List(Of DataGridViewRow)
-        Return f.RESULTS.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).ToList()
-    End Function
-
     ' Absolute humidity (g/kg) at 1.01325 bar, with the saturation pressure NorvotecClass uses.
     Private Shared Function AbsoluteHumidity(t As Double, rh As Double) As Double
         Dim pv = rh / 100 * Math.Exp(16.826686 * t / (228.73733 + t) + 6.4075) / 1000
@@ -17,7 +13,7 @@ Public Class Form2Tests
             f.MAXDP.Text = "200"
             f.Button1.PerformClick()
 
-            Dim found = Rows(f)
+            Dim found = DataRows(f.RESULTS)
             Assert.NotEmpty(found)
             For Each row In found
                 Assert.StartsWith("PHE", CStr(row.Cells("Exchanger model").Value))
@@ -42,7 +38,7 @@ Public Class Form2Tests
             f.MINREND.Text = "0"
             f.Button1.PerformClick()
 
-            Dim found = Rows(f)
+            Dim found = DataRows(f.RESULTS)
             Assert.NotEmpty(found)
             Assert.All(found, Sub(r) Assert.Equal(1000.0, CDbl(r.Cells("Diameter").Value)))
         End Using
@@ -53,7 +49,7 @@ Public Class Form2Tests
         Using f = Open(Of Form2)()
             f.MINREND.Text = "99"
             f.Button1.PerformClick()
-            Assert.Empty(Rows(f))
+            Assert.Empty(DataRows(f.RESULTS))
         End Using
     End Sub
 

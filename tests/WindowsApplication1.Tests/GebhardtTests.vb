@@ -7,7 +7,7 @@ Public Class GebhardtTests
     End Function
 
     Private Shared Function FanRows(f As GEBHARDT) As Integer
-        Return f.RESULTS.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
+        Return DataRows(f.RESULTS).Count
     End Function
 
     <Fact>
@@ -38,7 +38,7 @@ Public Class GebhardtTests
             f.RESULTS.CurrentCell = f.RESULTS.Item(0, fan)
             f.Button2.PerformClick()
 
-            Dim belts = f.BELTS.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
+            Dim belts = DataRows(f.BELTS).Count
             Assert.True(belts > 0)
             Dim fanSpeed = Value(f.RESULTS, "DREHZAHL", fan), motorSpeed = Value(f.RESULTS, "NENNDREHZAHL", fan)
             For belt = 0 To belts - 1
