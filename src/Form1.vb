@@ -3,7 +3,6 @@ Public Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim COILPARAM(99) As Double
         Dim ret As Short
-        Dim CUR As String
 
         Dim Cuc As New DBMDLL.Coil
 
@@ -139,8 +138,7 @@ Public Class Form1
         If CALCMODE.SelectedItem = "Certified" Then COILPARAM(77) = 2
 
         'Evita sbagli nel percorso
-        CUR = My.Computer.FileSystem.CurrentDirectory
-        ChDir(CUR)
+        ChDir(My.Computer.FileSystem.CurrentDirectory)
 
         ret = Cuc.ClCoil(COILPARAM)
 
@@ -199,8 +197,7 @@ Public Class Form1
         NR.Text = "0"
         NC.Text = "0"
 
-        Dim ASTest As System.Reflection.Assembly
-        ASTest = System.Reflection.Assembly.LoadFrom("DBM\DBMDLL.DLL")
+        System.Reflection.Assembly.LoadFrom("DBM\DBMDLL.DLL")
 
     End Sub
 

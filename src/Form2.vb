@@ -1,9 +1,7 @@
-Imports DBMDLL
 Public Class Form2
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim Hex As New NorvotecClass
-        Dim Folder As String
         Hex.InitCalculation()
         Hex.SetRecType(TYPE.SelectedIndex)
         Hex.SetDimension(Convert.ToDouble(LENGTH.Text), Convert.ToDouble(HEIGHT1.Text))
@@ -26,7 +24,6 @@ Public Class Form2
 
         ' Minimum efficiency is rounded to an integer: 50.5 becomes 50, 51.5 becomes 52.
         Hex.SetSelectionParameter(CInt(Convert.ToDouble(MINREND.Text)), Convert.ToDouble(MAXDP.Text))
-        Folder = My.Computer.FileSystem.CurrentDirectory
         'Main simulation algorithm
         Hex.ClExchangers()
 
