@@ -13,7 +13,6 @@ Public Class NorvotecClass
     ''' <summary>
     ''' Returns absolute humidity in g/kg from temperature, relative humidity in percent and
     ''' pressure in bar. Humidity 0 gives 0, above 100 is clamped to 100, below 0 gives -99.
-    ''' Example: 20, 50, 1.01325 gives about 7.29.
     ''' </summary>
     Private Function ClUmAss(ByVal Temp As Double, ByVal Hum As Double, ByVal Press As Double)
         If (Hum = 0) Then Return 0
@@ -30,8 +29,7 @@ Public Class NorvotecClass
     End Function
 
     Private Function ClPresSat(ByVal Temp As Double)
-        ' Saturation pressure in kPa; 2.71828 stands in for e. Example: 0 gives about 0.606, 20
-        ' gives about 2.35.
+        ' Saturation pressure in kPa; 2.71828 stands in for e.
         ClPresSat = (16.826686 * Temp / (228.73733 + Temp) + 6.4075)
         ClPresSat = (2.71828 ^ (ClPresSat) / 1000)
     End Function
@@ -57,7 +55,7 @@ Public Class NorvotecClass
 
     Public Sub SetSupplyData(q As Double, temp As Double, hum As Double)
 
-        ' Flow is scaled by 1.2 / 1.29275 before it is passed on; 1000 becomes about 928.2.
+        ' Flow is scaled by 1.2 / 1.29275 before it is passed on.
         ' Humidity always uses 1.01325 bar.
         vInp(5) = q * 1.2 / 1.29275
         vInp(6) = 1.01325
@@ -223,19 +221,10 @@ Public Class NorvotecClass
 
     Public Sub ClExchangers()
 
-        Dim vInpT(49), vOuput(49) As Double
-        Dim Pi(100) As Char
+        Dim vOutput(49) As Double
+        Dim code As String
         Dim t As DataRow
         Dim i, nrec As Integer
-        Dim dirname As String
-
-
-        For i = 0 To 49
-            vInpT(i) = vInp(i)
-        Next
-
-        dirname = CurDir()
-        dirname = My.Computer.FileSystem.CurrentDirectory
 
         ' Passes element 0 by reference so the library reads the whole array; it returns the match
         ' count.
@@ -246,13 +235,13 @@ Public Class NorvotecClass
             results = New DataSet
             results.Tables.Add(New DataTable())
             Dim x As DataColumn = New DataColumn
-            x.DataType = Type.GetType("System.String")
+            x.DataType = GetType(String)
             x.ColumnName = "Exchanger model"
             results.Tables(0).Columns.Add(x)
 
             For i = 1 To 14
                 Dim y As DataColumn = New DataColumn
-                y.DataType = Type.GetType("System.Double")
+                y.DataType = GetType(Double)
                 y.ColumnName = col(i - 1)
                 results.Tables(0).Columns.Add(y)
             Next
@@ -261,17 +250,17 @@ Public Class NorvotecClass
         End If
 
         For i = 1 To nrec
-            GetRecResults(i, vOuput(0))
+            GetRecResults(i, vOutput(0))
 
-            ' In the plate layout, rows where vOuput(24) exceeds the length given to SetDimension
+            ' In the plate layout, rows where vOutput(24) exceeds the length given to SetDimension
             ' are skipped. A length of 0 disables this check.
-            If vInp(0) = 1 And vOuput(24) > vInp(15) And vInp(15) > 0 Then Continue For
+            If vInp(0) = 1 And vOutput(24) > vInp(15) And vInp(15) > 0 Then Continue For
 
             t = results.Tables(0).NewRow
 
             Try
-                Pi = Space(100)
-                t(0) = RecModelInfoA(i, Pi)
+                code = Space(100)
+                t(0) = RecModelInfoA(i, code)
             Catch ex As AccessViolationException
                 t(0) = "N.A."
             End Try
@@ -286,35 +275,33 @@ Public Class NorvotecClass
                 t(0) = "N.A."
             End Try
 
-            t(1) = vOuput(3)
-            t(2) = ClUmRel(vOuput(3), vOuput(4), 1.013)
-            t(3) = vOuput(2)
-            t(4) = vOuput(10)
-            t(5) = ClUmRel(vOuput(10), vOuput(11), 1.013)
-            t(6) = vOuput(9)
-            t(7) = vOuput(19)
-            t(9) = vOuput(20)
-            t(10) = vOuput(5)
+            t(1) = vOutput(3)
+            t(2) = ClUmRel(vOutput(3), vOutput(4), 1.013)
+            t(3) = vOutput(2)
+            t(4) = vOutput(10)
+            t(5) = ClUmRel(vOutput(10), vOutput(11), 1.013)
+            t(6) = vOutput(9)
+            t(7) = vOutput(19)
+            t(9) = vOutput(20)
+            t(10) = vOutput(5)
 
             If vInp(0) = 2 Then
-                t(11) = vOuput(24)
-                If vOuput(24) <= 600 Then
-                    ' Example: 1370 gives 1000 when vOuput(24) is at most 600.
-                    t(8) = vOuput(21) / 1.37
+                t(11) = vOutput(24)
+                If vOutput(24) <= 600 Then
+                    t(8) = vOutput(21) / 1.37
                 Else
-                    t(8) = vOuput(21) / 1.5
+                    t(8) = vOutput(21) / 1.5
                 End If
 
-                t(13) = vOuput(29)
+                t(13) = vOutput(29)
             Else
-                t(11) = vOuput(24)
-                t(8) = vOuput(21)
-                t(14) = vOuput(25)
+                t(11) = vOutput(24)
+                t(8) = vOutput(21)
+                t(14) = vOutput(25)
             End If
 
-            ' Divided by 1000: 2500 becomes 2.5. Each layout leaves one of columns 13 and 14 as
-            ' DBNull.
-            t(12) = vOuput(15) / 1000
+            ' Each layout leaves one of columns 13 and 14 as DBNull.
+            t(12) = vOutput(15) / 1000
 
             results.Tables(0).Rows.Add(t)
         Next
