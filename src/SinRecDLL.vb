@@ -1,8 +1,6 @@
-Imports System
-
 ''' <summary>
-''' Value type: assignment copies it. Every field is Double except LR_ANORD and VERSION, which are
-''' String.
+''' Inputs of GebhardtClass.GetTransmission: one fan's belt drive, in the terms of the library's
+''' Flachriementrieb.
 ''' </summary>
 Public Structure inputBelt
     Public A_MIN As Double
@@ -34,7 +32,8 @@ Public Structure inputBelt
 End Structure
 
 ''' <summary>
-''' volume, pressure and temp are Double; type, exec and manufacturer are Integer.
+''' Inputs of GebhardtClass.SearchFan: air volume (m3/h), static pressure (Pa), fan type and
+''' execution.
 ''' </summary>
 Public Structure inputFan
     Public volume As Double
