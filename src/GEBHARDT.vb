@@ -21,7 +21,7 @@ Public Class GEBHARDT
         End If
 
         If TYPE.SelectedItem = "Plug fan" Then
-            myInput.type = GebhardtClass.TypeFan.axial
+            myInput.type = GebhardtClass.TypeFan.plugfan
         End If
 
         ' Uses the current culture and throws on empty or non-numeric text.

@@ -30,7 +30,7 @@ Public Class GebhardtClass
     Public Enum TypeFan As Integer
         forwardblades = 1
         backwardblades = 2
-        axial = 4
+        plugfan = 4
     End Enum
 
     ''' <summary>

@@ -51,7 +51,7 @@ Public Class GebhardtTests
     Public Sub SearchFanRefusesAnUnknownTypeAndAnExecutionOutOfRange()
         Dim unknownType As New inputFan With {.type = 3, .exec = 1, .volume = 5000, .pressure = 500}
         Assert.Equal(-1L, New GebhardtClass().SearchFan(unknownType))
-        Dim badExecution As New inputFan With {.type = GebhardtClass.TypeFan.axial, .exec = 4, .volume = 5000, .pressure = 500}
+        Dim badExecution As New inputFan With {.type = GebhardtClass.TypeFan.plugfan, .exec = 4, .volume = 5000, .pressure = 500}
         Assert.Equal(-2L, New GebhardtClass().SearchFan(badExecution))
     End Sub
 
