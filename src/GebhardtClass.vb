@@ -58,15 +58,13 @@ Public Class GebhardtClass
     Public Declare Function Flachriementrieb Lib "proselecta2_ws.dll" (ByVal erg As String, ByVal len As Integer, ByVal A_MIN As String, ByVal A_V As String, ByVal B_V As String, ByVal C_DYN_V As String, ByVal C_V As String, ByVal C2_SOLL As String, ByVal D_M_MAX As String, ByVal DL_V As String, ByVal DW_V As String, ByVal DREH_TOLERANZ As String, ByVal EXP_P As String, ByVal FP_MIN As String, ByVal FQMAX As String, ByVal G_R_V As String, ByVal G_W_V As String, ByVal L10_H_MIN As String, ByVal LR_ANORD As String, ByVal MIN_ANTR As String, ByVal N_V_ZUL As String, ByVal N_V As String, ByVal NMOT As String, ByVal P_W_ZUL As String, ByVal P_W As String, ByVal PMOT As String, ByVal WELLD As String, ByVal VERSION As String) As Integer
 
 
-    Dim col(13) As String
-
     ''' <summary>
     ''' Searches the fan in Nicotra
     ''' </summary>
     ''' <returns>The number of matched results</returns>
     ''' <remarks>found results are stored in "results"</remarks>
     Public Function SearchFan(ByVal inputvalue As inputFan) As Long
-        Dim webservicecheck As Integer
+        Dim replyLength As Integer
 
         ' increase buffer artifically
         Dim orgBufnum As Integer = 1000
@@ -75,7 +73,7 @@ Public Class GebhardtClass
         Dim myPressure As String
         ' The DLL writes into this string, so it must be pre-sized; the length passed is one less,
         ' e.g. 1000 for a 1001-character buffer.
-        Dim col As String = Space(orgBufnum + 1)
+        Dim reply As String = Space(orgBufnum + 1)
         Dim act_dir As String
 
         ' start the background process if it is not running
@@ -88,8 +86,8 @@ Public Class GebhardtClass
 
         Dim myDrive As String = "RIEMEN"
 
-        Dim [myclass] As String
-        [myclass] = "ID_KEIN"
+        Dim myAtexClass As String
+        myAtexClass = "ID_KEIN"
 
         Dim MIN_ANTR As String
         Dim MAX_ANTR As String
@@ -146,16 +144,16 @@ Public Class GebhardtClass
         Do
             ' Arguments are passed by position and the parameter names in the Declare do not reach
             ' the DLL, so the order must match the DLL's. Decimal literals here use a comma.
-            webservicecheck = Blackbox(col, orgBufnum, myDrive, myType, myexec, [myclass], "ID_KEIN", "20", "C", myVolume, "m3/h", "", myPressure, "PA", "A", "1,2", "kg/m^3", MIN_ANTR, MAX_ANTR, "0,9", "1,4", "0", "0", "0", "0", "0", "MM", "0", "MM", "3-400-50", "NEIN", "NEIN", "3.6", "EN")
+            replyLength = Blackbox(reply, orgBufnum, myDrive, myType, myexec, myAtexClass, "ID_KEIN", "20", "C", myVolume, "m3/h", "", myPressure, "PA", "A", "1,2", "kg/m^3", MIN_ANTR, MAX_ANTR, "0,9", "1,4", "0", "0", "0", "0", "0", "MM", "0", "MM", "3-400-50", "NEIN", "NEIN", "3.6", "EN")
             ' Blackbox returns the length the reply needs. Only when that exceeds orgBufnum is the
             ' buffer resized and the reply read with GetWebserviceLastResult; either way that many
-            ' characters of col are parsed.
-            If webservicecheck > orgBufnum Then
-                orgBufnum = webservicecheck
-                col = Space(orgBufnum + 1)
-                webservicecheck = GetWebserviceLastResult(col, orgBufnum) ' get results
+            ' characters of reply are parsed.
+            If replyLength > orgBufnum Then
+                orgBufnum = replyLength
+                reply = Space(orgBufnum + 1)
+                replyLength = GetWebserviceLastResult(reply, orgBufnum) ' get results
             End If
-            If webservicecheck > 0 Then AddResultNicotra(Left(col, webservicecheck))
+            If replyLength > 0 Then AddResultNicotra(Left(reply, replyLength))
 
             ' check if there is alternative choice
             If (inputvalue.type <> 4) Then
@@ -178,7 +176,7 @@ Public Class GebhardtClass
                 Continue Do
             End If
 
-            ' From here the length passed is 1 while col keeps at least 1001 characters, so any
+            ' From here the length passed is 1 while reply keeps at least 1001 characters, so any
             ' reply longer than one character is fetched and parsed.
             orgBufnum = 1
             If MAX_ANTR = "1112" Then
@@ -214,9 +212,9 @@ Public Class GebhardtClass
         End If
 
         Dim end_ As Integer = str.IndexOf(c2seek, pos)
-        If ((end_ = -1)) Then
-            If ((pos = 0)) Then
-                pos = (str.Length + 1)
+        If end_ = -1 Then
+            If pos = 0 Then
+                pos = str.Length + 1
                 Return str
 
             End If
@@ -224,8 +222,8 @@ Public Class GebhardtClass
             end_ = str.Length
         End If
 
-        Dim ret As String = str.Substring(pos, (end_ - pos))
-        pos = (end_ + 1)
+        Dim ret As String = str.Substring(pos, end_ - pos)
+        pos = end_ + 1
         Return ret
 
     End Function
@@ -234,12 +232,9 @@ Public Class GebhardtClass
     ''' Start background process Nicotra
     ''' </summary>
     Private Sub StartNicotra()
-        Dim webservicecheck As Integer
-
         Dim act_dir As String = My.Computer.FileSystem.CurrentDirectory
 
-        webservicecheck = IsWebserviceRunning()
-        If webservicecheck <> 1 Then
+        If IsWebserviceRunning() <> 1 Then
             Process.Start(act_dir + "\GEBHARDT\proselecta2_webservice.exe")
         End If
     End Sub
@@ -361,12 +356,12 @@ Public Class GebhardtClass
         ' increment buffer artifically
         Dim orgBufnum As Integer = 1000
 
-        Dim webservicecheck As Integer
+        Dim replyLength As Integer
         ' 26 slots, of which indexes 0 to 24 are used; VERSION goes to the DLL directly.
         Dim BeltArray(25) As String
 
 
-        Dim col As String = Space(orgBufnum + 1)
+        Dim reply As String = Space(orgBufnum + 1)
         ' Invariant culture writes decimals with a point whatever the machine's locale.
         BeltArray(0) = inputvalue.A_MIN.ToString(System.Globalization.CultureInfo.InvariantCulture)
         BeltArray(1) = inputvalue.A_V.ToString(System.Globalization.CultureInfo.InvariantCulture)
@@ -395,20 +390,20 @@ Public Class GebhardtClass
         BeltArray(24) = inputvalue.WELLD.ToString(System.Globalization.CultureInfo.InvariantCulture)
 
         ' First we collect overall belts results
-        webservicecheck = Flachriementrieb(col, orgBufnum, BeltArray(0), BeltArray(1), BeltArray(2), BeltArray(3), BeltArray(4), BeltArray(5), BeltArray(6), BeltArray(7), _
+        replyLength = Flachriementrieb(reply, orgBufnum, BeltArray(0), BeltArray(1), BeltArray(2), BeltArray(3), BeltArray(4), BeltArray(5), BeltArray(6), BeltArray(7), _
                                      BeltArray(8), BeltArray(9), BeltArray(10), BeltArray(11), BeltArray(12), BeltArray(13), BeltArray(14), BeltArray(15), BeltArray(16), BeltArray(17), _
                                      BeltArray(18), BeltArray(19), BeltArray(20), BeltArray(21), BeltArray(22), BeltArray(23), BeltArray(24), inputvalue.VERSION)
 
         ' A reply longer than 1000 characters is read with GetWebserviceLastResult. An empty reply
         ' yields 0, leaving beltResults unchanged; otherwise the count includes rows from earlier
         ' calls.
-        If webservicecheck > orgBufnum Then
-            orgBufnum = webservicecheck
-            col = Space(orgBufnum + 1)
-            webservicecheck = GetWebserviceLastResult(col, orgBufnum) ' get results
+        If replyLength > orgBufnum Then
+            orgBufnum = replyLength
+            reply = Space(orgBufnum + 1)
+            replyLength = GetWebserviceLastResult(reply, orgBufnum) ' get results
         End If
-        If webservicecheck > 0 Then
-            AddBeltNicotra(Left(col, webservicecheck))
+        If replyLength > 0 Then
+            AddBeltNicotra(Left(reply, replyLength))
             Return beltResults.Tables(0).Rows.Count
         Else
             Return 0
