@@ -253,9 +253,9 @@ Public Class GebhardtClass
     Private Sub AddResultNicotra(ByVal result As String)
 
         Dim strResult As String
-        Dim pos As Integer
-        Dim new_pos As Integer
-        Dim max_pos As Integer
+        Dim lineIndex As Integer
+        Dim field As Integer
+        Dim column As Integer
 
         Dim objRow As DataRow
 
@@ -268,45 +268,42 @@ Public Class GebhardtClass
 
             Dim header As DataColumn
             header = New DataColumn()
-            header.DataType = System.Type.GetType("System.String")
+            header.DataType = GetType(String)
             header.ColumnName = "Fan serie"
             results.Tables(0).Columns.Add(header)
 
             ' Fan serie plus C1 to C80 gives 81 string columns; the first line of a reply renames
             ' them.
-            For loop_1 = 1 To 80
+            For i = 1 To 80
                 header = New DataColumn()
-                header.DataType = System.Type.GetType("System.String")
-                header.ColumnName = "C" & loop_1
+                header.DataType = GetType(String)
+                header.ColumnName = "C" & i
                 results.Tables(0).Columns.Add(header)
             Next
         End If
 
-        pos = 0
+        lineIndex = 0
 
         ' parse loop
         Dim single_record As String()
         Dim one_line As String
-        Dim separators() As Char = New [Char](0) {}
-        separators(0) = Chr(10)
+        Dim separators() As Char = {ControlChars.Lf}
         single_record = result.Split(separators)
-        pos = 0
-        Dim line_num As Integer = 1
+        Dim fieldStep As Integer = 1
 
         For Each one_line In single_record
 
             ' skip empty lines
-            If ((one_line.Trim() <> "")) Then
+            If one_line.Trim() <> "" Then
 
                 Dim fields As String()
                 Dim separator(1) As Char
-                separator(0) = Chr(9)  ' tab
-                separator(1) = Chr(59)  'semicolon
+                separator(0) = ControlChars.Tab
+                separator(1) = ";"c
                 fields = one_line.Split(separator) ' Split points on two separators
 
 
-                new_pos = 0
-                max_pos = 0
+                column = 0
 
                 ' create the row of the table
                 objRow = results.Tables(0).NewRow()
@@ -315,39 +312,38 @@ Public Class GebhardtClass
                 ' name columns and odd fields fill the row. Later lines start at 1 and step 2, so
                 ' only values are read. Example: "A;1;B;2" renames columns 0 and 1 to A and B and
                 ' adds the row 1,2; a later "A;3;B;4" adds 3,4.
-                For new_pos = (IIf(line_num = 1, 0, 1)) To fields.Count Step line_num
-                    ' The For bound is inclusive, so the last pass reaches fields.Count and stops
+                For field = If(fieldStep = 1, 0, 1) To fields.Length Step fieldStep
+                    ' The For bound is inclusive, so the last pass reaches fields.Length and stops
                     ' here before indexing past the array.
-                    If (new_pos >= fields.Count()) Then
+                    If field >= fields.Length Then
                         Exit For  ' check overflowing string
                     End If
 
-                    strResult = fields(new_pos)  'unit descr
+                    strResult = fields(field)  'unit descr
 
-                    ' pos counts every line, blank ones too. If the first line is blank, no column
-                    ' is renamed and later lines still read only odd fields. Parity test: 5 -
-                    ' Int(5/2)*2 = 1, so index 5 is a value.
-                    If (pos = 0) And (((new_pos) - (Int((new_pos) / 2) * 2) = 0)) Then
-                        '' we are cycling the headers
-                        If strResult = "BAUGROESSE" And max_pos > 1 Then strResult = "BAUGROESSEMOTOR"
-                        results.Tables(0).Columns(max_pos).ColumnName = strResult
+                    ' lineIndex counts every line, blank ones too. If the first line is blank, no
+                    ' column is renamed and later lines still read only odd fields.
+                    If lineIndex = 0 And field Mod 2 = 0 Then
+                        ' we are cycling the headers
+                        If strResult = "BAUGROESSE" And column > 1 Then strResult = "BAUGROESSEMOTOR"
+                        results.Tables(0).Columns(column).ColumnName = strResult
                     Else
                         ' check that column didn't overflow
 
-                        If (max_pos > 80) Then
+                        If (column > 80) Then
                             Exit For
                         End If
 
-                        objRow(max_pos) = strResult
-                        max_pos += 1
+                        objRow(column) = strResult
+                        column += 1
                     End If
                 Next
                 results.Tables(0).Rows.Add(objRow)
             End If
 
 
-            pos += 1
-            line_num = 2
+            lineIndex += 1
+            fieldStep = 2
         Next
     End Sub
 
@@ -417,9 +413,9 @@ Public Class GebhardtClass
     Private Sub AddBeltNicotra(ByVal result As String)
 
         Dim strResult As String
-        Dim pos As Integer
-        Dim new_pos As Integer
-        Dim max_pos As Integer
+        Dim lineIndex As Integer
+        Dim field As Integer
+        Dim column As Integer
 
         Dim objRow As DataRow
 
@@ -430,77 +426,74 @@ Public Class GebhardtClass
 
             Dim header As DataColumn
             header = New DataColumn()
-            header.DataType = System.Type.GetType("System.String")
+            header.DataType = GetType(String)
             header.ColumnName = "Belts"
             beltResults.Tables(0).Columns.Add(header)
 
             ' Belts plus C1 to C17 gives 18 columns, indexes 0 to 17.
-            For loop_1 = 1 To 17
+            For i = 1 To 17
                 header = New DataColumn()
-                header.DataType = System.Type.GetType("System.String")
-                header.ColumnName = "C" & loop_1
+                header.DataType = GetType(String)
+                header.ColumnName = "C" & i
                 beltResults.Tables(0).Columns.Add(header)
             Next
         End If
 
-        pos = 0
+        lineIndex = 0
 
         ' parse loop
         Dim single_record As String()
         Dim one_line As String
-        Dim separators() As Char = New [Char](0) {}
-        separators(0) = Chr(10)
+        Dim separators() As Char = {ControlChars.Lf}
         single_record = result.Split(separators)
-        pos = 0
-        Dim line_num As Integer = 1
+        Dim fieldStep As Integer = 1
 
         For Each one_line In single_record
 
             ' skip empty lines
-            If ((one_line.Trim() <> "")) Then
+            If one_line.Trim() <> "" Then
 
                 Dim fields As String()
                 Dim separator(1) As Char
-                separator(0) = Chr(9)  ' tab
-                separator(1) = Chr(59)  'semicolon
+                separator(0) = ControlChars.Tab
+                separator(1) = ";"c
                 fields = one_line.Split(separator) ' Split points on two separators
 
 
-                new_pos = 0
-                max_pos = 0
+                column = 0
 
                 ' create the row of the table
                 objRow = beltResults.Tables(0).NewRow()
 
-                For new_pos = (IIf(line_num = 1, 0, 1)) To fields.Count Step line_num
-                    If (new_pos >= fields.Count()) Then
+                For field = If(fieldStep = 1, 0, 1) To fields.Length Step fieldStep
+                    If field >= fields.Length Then
                         Exit For  ' check overflowing string
                     End If
 
-                    strResult = fields(new_pos)  'unit descr
+                    strResult = fields(field)  'unit descr
 
                     ' Same layout as the fan reply: on the first line even fields name columns and
                     ' odd fields are values.
-                    If (pos = 0) And (((new_pos) - (Int((new_pos) / 2) * 2) = 0)) Then
-                        '' we are cycling the headers
-                        beltResults.Tables(0).Columns(max_pos).ColumnName = strResult
+                    If lineIndex = 0 And field Mod 2 = 0 Then
+                        ' we are cycling the headers
+                        beltResults.Tables(0).Columns(column).ColumnName = strResult
                     Else
                         ' check that column didn't overflow
 
-                        If (max_pos > 80) Then
+                        If (column > 80) Then
                             Exit For
                         End If
 
-                        objRow(max_pos) = strResult
-                        max_pos += 1
+                        objRow(column) = strResult
+                        column += 1
                     End If
                 Next
                 beltResults.Tables(0).Rows.Add(objRow)
             End If
 
 
-            pos += 1
-            line_num = 2
+            lineIndex += 1
+            fieldStep = 2
         Next
     End Sub
 
